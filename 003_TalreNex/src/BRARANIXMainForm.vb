@@ -117,7 +117,7 @@ Partial Public Class BRARANIXMainForm
     ''' Change Contacts Group, with the folder name as its text.
     ''' </summary>
     Private Sub GetAllContactFolders(ByVal folders As Outlook.Folders)
-        For int = 1 To folders.Count
+        For int As Integer = 1 To folders.Count
             Try
                 If folders.Item(int).DefaultItemType = Outlook.OlItemType.olContactItem Then
                     ' Folders named "Contacts" get no menu entry because the designer's Contacts
@@ -550,7 +550,7 @@ Partial Public Class BRARANIXMainForm
                 ' which works because the ListViewItem constructor copies the strings into new
                 ' subitems.
                 Dim full_list(3) As String
-                For int = 0 To ResumeFileOpener.FileNames.Length - 1
+                For int As Integer = 0 To ResumeFileOpener.FileNames.Length - 1
                     full_list(0) = CStr(ResumeFileOpener.SafeFileNames.GetValue(int)) 'attachment_label
                     full_list(1) = CStr(ResumeFileOpener.FileNames.GetValue(int)) 'file path 
                     full_list(2) = "DOC" ' file type
