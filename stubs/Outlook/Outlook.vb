@@ -107,7 +107,7 @@ Namespace Microsoft.Office.Interop.Outlook
             For i As Integer = 1 To folders.Count
                 For Each item As Object In CType(folders.Item(i).Items, ItemsClass).List
                     Dim mail As _MailItem = TryCast(item, _MailItem)
-                    If If(mail IsNot Nothing, mail.EntryID, CType(item, _ContactItem).EntryID) = id Then Return item
+                    If mail IsNot Nothing AndAlso mail.EntryID = id Then Return item
                 Next
                 Dim inner As Object = Find(folders.Item(i).Folders, id)
                 If inner IsNot Nothing Then Return inner
@@ -304,7 +304,6 @@ Namespace Microsoft.Office.Interop.Outlook
     End Class
 
     Public Interface _ContactItem
-        ReadOnly Property EntryID As String
         Property FirstName As String
         Property LastName As String
         Property Email1Address As String
@@ -328,7 +327,6 @@ Namespace Microsoft.Office.Interop.Outlook
     Public Class ContactItemClass
         Implements ContactItem
 
-        Public ReadOnly Property EntryID As String = Guid.NewGuid().ToString("N") Implements _ContactItem.EntryID
         Public Property FirstName As String Implements _ContactItem.FirstName
         Public Property LastName As String Implements _ContactItem.LastName
         Public Property Email1Address As String Implements _ContactItem.Email1Address
