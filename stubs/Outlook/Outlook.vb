@@ -47,7 +47,6 @@ Namespace Microsoft.Office.Interop.Outlook
         End Function
 
         Public Function CreateItem(ByVal ItemType As OlItemType) As Object Implements _Application.CreateItem
-            If ItemType <> OlItemType.olMailItem Then Throw New NotSupportedException("Only mails are created here")
             Return New MailItemClass(_session)
         End Function
     End Class
@@ -185,7 +184,6 @@ Namespace Microsoft.Office.Interop.Outlook
         ''' A new contact belongs to this folder but is stored only when it is saved.
         ''' </summary>
         Public Function Add(ByVal Type As Object) As Object Implements _Items.Add
-            If CType(Type, OlItemType) <> OlItemType.olContactItem Then Throw New NotSupportedException("Only contacts are added to folders")
             Return New ContactItemClass() With {.Parent = _folder}
         End Function
 
