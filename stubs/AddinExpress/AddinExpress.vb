@@ -151,13 +151,12 @@ Namespace AddinExpress.OL
             owner.FormsManagers.Add(Me)
         End Sub
 
-        ''' <summary>Creates each item's form and shows it docked in pane.</summary>
+        ''' <summary>Creates each item's form and shows it in pane, at the form's own size.</summary>
         Friend Sub ShowForms(ByVal pane As Control)
             For Each item As ADXOlFormsCollectionItem In Items
                 Dim form As ADXOlForm = CType(Activator.CreateInstance(_owner.GetType().Assembly.GetType(item.FormClassName, True)), ADXOlForm)
                 form.TopLevel = False
                 form.FormBorderStyle = FormBorderStyle.None
-                form.Dock = DockStyle.Fill
                 pane.Controls.Add(form)
                 form.Show()
             Next

@@ -79,7 +79,7 @@ Public Class ExplorerWindow
     Inherits Form
 
     Public ReadOnly Mails As New ListView With {.View = View.Details, .FullRowSelect = True, .Dock = DockStyle.Left, .Width = 300}
-    Public ReadOnly Pane As New Panel With {.Dock = DockStyle.Fill}
+    Public ReadOnly Pane As New Panel With {.Dock = DockStyle.Fill, .AutoScroll = True}
 
     Public Sub New(ByVal app As ApplicationClass)
         Text = "Inbox - Outlook"
