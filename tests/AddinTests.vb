@@ -116,16 +116,19 @@ Public Class AddinTests
 
     Public Shared Sub T9_ConvertPaidCreatesContactsFromDocAndEmailRows()
         Service.Credits("paid-code") = 5
-        Dim resumeFile As String = Path.Combine(NewFolder(), "john.txt")
+        Dim resumeFile As String = Path.Combine(NewFolder(), "john.txt"), emptyFile As String = Path.Combine(NewFolder(), "empty.txt")
         File.WriteAllText(resumeFile, vbLf & "John Q Public" & vbLf & "Mobile 555-444-0123, john@example.com" & vbLf)
+        File.WriteAllText(emptyFile, "")
+        ' A results file left from an earlier failure does not stop the conversions.
+        File.WriteAllText(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "alex_results.xml"), "")
         Using window As ExplorerWindow = Open("paid-code")
-            ChooseFiles(Sub() Part(Of ToolStripMenuItem)(Pane(window), "PaseResumeFromToolStripMenuItem").PerformClick(), Part(Of OpenFileDialog)(Pane(window), "ResumeFileOpener"), {resumeFile})
+            ChooseFiles(Sub() Part(Of ToolStripMenuItem)(Pane(window), "PaseResumeFromToolStripMenuItem").PerformClick(), Part(Of OpenFileDialog)(Pane(window), "ResumeFileOpener"), {resumeFile, emptyFile})
             DropMails(window, "Resume from Jane")
             For Each row As ListViewItem In Rows(window)
                 row.Selected = True
             Next
             Part(Of Button)(Pane(window), "main_form_convert_button").PerformClick()
-            Check(Output(window).Contains("Contact (vCard) created for: John Q Public" & vbLf & "Contact (vCard) created for: Jane Doe"), Output(window))
+            Check(Output(window).Contains("Contact (vCard) created for: John Q Public" & vbLf & "ERROR: Could not convert attachment empty.txt" & vbLf & "Contact (vCard) created for: Jane Doe"), Output(window))
             Same(0, Rows(window).Count)
             Dim saved As List(Of Outlook.ContactItem) = Contacts(Store(window).GetDefaultFolder(Outlook.OlDefaultFolders.olFolderContacts))
             Same("John|Q Public|john@example.com|(555) 444-0123|", saved(0).FirstName & "|" & saved(0).LastName & "|" & saved(0).Email1Address & "|" & saved(0).MobileTelephoneNumber & "|" & saved(0).HomeTelephoneNumber)
@@ -221,6 +224,21 @@ Public Class AddinTests
             Dim mail As Outlook.MailItem = CType(Store(window).GetDefaultFolder(Outlook.OlDefaultFolders.olFolderSentMail).Items.Item(1), Outlook.MailItem)
             Same("support@caltenix.example|ALEX Desktop Support", mail.To & "|" & mail.Subject)
             Same("ALEX Desktop for Outlook" & vbCrLf & "1.0" & vbCrLf & "CalteNix" & vbCrLf & "Turns resume attachments into Outlook contacts." & vbCrLf & vbCrLf & vbCrLf & "It does not start.", mail.Body)
+            ' Without a skin file the dialog shows the error, then still sends the text.
+            Dim skin As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "skin_xml.xml")
+            File.Move(skin, skin & ".away")
+            Try
+                shown = Messages(
+                    Sub() Part(Of ToolStripMenuItem)(Pane(window), "EmailSupportToolStripMenuItem").PerformClick(),
+                    Sub(dialog)
+                        Part(Of RichTextBox)(dialog, "support_msg").Text = "No skin."
+                        Part(Of Button)(dialog, "button1").PerformClick()
+                    End Sub)
+            Finally
+                File.Move(skin & ".away", skin)
+            End Try
+            Same("Your support email has been sent.", shown.Last())
+            Same(vbCrLf & vbCrLf & "No skin.", CType(Store(window).GetDefaultFolder(Outlook.OlDefaultFolders.olFolderSentMail).Items.Item(2), Outlook.MailItem).Body)
         End Using
     End Sub
 

@@ -43,6 +43,9 @@ Public Class InstallerAssistantTests
         File.WriteAllText(folder & "skin_xml.xml", "<Skin/>")
         Check(Run(folder, "u x y z"), "program closed")
         Check(Not File.Exists(folder & "skin_xml.xml"), "skin deleted")
+        File.WriteAllText(folder & "skin_xml.xml", "<Skin/>")
+        Check(Run(folder, "u " & folder), "program closed with mode and target only")
+        Check(Not File.Exists(folder & "skin_xml.xml"), "skin deleted with mode and target only")
     End Sub
 
     Public Shared Sub OtherModeLeavesWindowOpen()

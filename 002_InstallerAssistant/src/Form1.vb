@@ -29,10 +29,10 @@ Public Class Form1
         'strings - t1, t2, t3 and t4
         t1 = f(1).ToLower
         t2 = f(2).ToLower
-        t3 = f(3)
-        ' At least four caller arguments are needed even for uninstall, because f(3) and f(4) are
-        ' read before the mode is checked.
-        t4 = f(4)
+        ' Uninstall may pass only the mode and a target path, so f(3) and f(4) are read only
+        ' when given.
+        t3 = If(f.Length > 3, f(3), "")
+        t4 = If(f.Length > 4, f(4), "")
 
         '----------------------------------------------------
         Me.Show()

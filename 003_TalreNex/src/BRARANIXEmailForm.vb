@@ -55,24 +55,24 @@ Partial Public Class BRARANIXEmailForm
         'This method will load a skin defined in an XML file.
         Dim file_name As String = "skin_xml.xml"
         'open a new file stream reader
-        Dim FS As New System.IO.FileStream(location + file_name, IO.FileMode.Open, FileAccess.Read)
+        Using FS As New System.IO.FileStream(location + file_name, IO.FileMode.Open, FileAccess.Read)
 
-        'create the XMLDocument to hole the XML and load the contents
-        Dim _doc As New XmlDocument()
-        ' With no resolver, loading does not fetch external resources such as DTDs or entities
-        ' referenced from the skin file.
-        _doc.XmlResolver = Nothing
-        _doc.Load(FS)
+            'create the XMLDocument to hole the XML and load the contents
+            Dim _doc As New XmlDocument()
+            ' With no resolver, loading does not fetch external resources such as DTDs or entities
+            ' referenced from the skin file.
+            _doc.XmlResolver = Nothing
+            _doc.Load(FS)
 
-        ' One ReadSkin wraps the loaded document and is applied to each control in turn; the file
-        ' stream stays open until all of them are done.
-        Dim skinner As New ReadSkin(_doc)
-        skinner.skinLogo(add_browser)
-        skinner.skinForm(Me)
-        skinner.skinTextBox(textBox1, True)
-        skinner.skinTextArea(to_box)
-        skinner.skinButton(button1)
-        FS.Close()
+            ' One ReadSkin wraps the loaded document and is applied to each control in turn; the
+            ' file stream stays open until all of them are done, or one of them fails.
+            Dim skinner As New ReadSkin(_doc)
+            skinner.skinLogo(add_browser)
+            skinner.skinForm(Me)
+            skinner.skinTextBox(textBox1, True)
+            skinner.skinTextArea(to_box)
+            skinner.skinButton(button1)
+        End Using
     End Sub
 
 #End Region
@@ -83,8 +83,8 @@ Partial Public Class BRARANIXEmailForm
     ''' Sends an invitation to each entered email address.
     ''' </summary>
     Private Sub button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles button1.Click
-        ' Only an exactly empty box is rejected; whitespace or stray semicolons pass through to
-        ' the send loop.
+        ' Only an exactly empty box is rejected; whitespace passes through to the send loop, and
+        ' empty entries between semicolons are dropped.
         If to_box.Text = "" Then
             MessageBox.Show("Please enter an email address into the text box.", "ALEX Desktop")
             Return
@@ -96,10 +96,9 @@ Partial Public Class BRARANIXEmailForm
             ' name with no space is used whole.
             Dim user As String = App.Session.CurrentUser.Name.ToString()
             Dim fname_lname() As String = user.Split(CType(" ", Char))
-            ' Late-bound call through Object, resolved at run time; the profile name is what the
-            ' header mailto link points at.
-            Dim email As String = CObj(App.Session).CurrentProfileName.ToString()
-            Dim recipients() As String = to_box.Text.Split(CType(";", Char))
+            ' The sender's address is what the header mailto link points at.
+            Dim email As String = App.Session.CurrentUser.Address
+            Dim recipients() As String = to_box.Text.Split(New Char() {";"c}, StringSplitOptions.RemoveEmptyEntries)
             ' The box is reused as a progress log; recipients were already captured above, so
             ' overwriting the typed text does not affect the loop.
             to_box.Text = "Sending ALEX Desktop invitations to:" & vbNewLine
@@ -122,9 +121,9 @@ Partial Public Class BRARANIXEmailForm
                     _message.HTMLBody = "<html>" & vbCrLf & _
                                       "<head>" & vbCrLf & _
                                         "<title>ALEX Desktop Invite</title>" & vbCrLf & _
-                                        "<meta http-equiv'Content-Type' content'text/html; charsetutf-8'>" & vbCrLf & _
+                                        "<meta http-equiv='Content-Type' content='text/html; charset=utf-8'>" & vbCrLf & _
                                       "</head>" & vbCrLf & _
-                                  "<body style'margin: 0px; padding:0px;' bgcolor='#ebebeb'>" & vbCrLf & _
+                                  "<body style='margin: 0px; padding:0px;' bgcolor='#ebebeb'>" & vbCrLf & _
                                     "<table width='98%' cellpadding='0' cellspacing='0' border='0'>" & vbCrLf & _
                                       "<tr>" & vbCrLf & _
                                         "<td colspan='2' style='padding: 10px 10px 10px 10px; background-color: 336699; font-family: Verdana, Geneva, Arial, Helvetica, sans-serif; font-size: 15px; font-weight: 600; color: ffffff;'>ALEX Desktop Invite from <a style='font-family: Verdana, Geneva, Arial, Helvetica, sans-serif; font-size: 15px; font-weight: 600; color: ffffff;' href='mailto:" & email & "'>" & user & "</a></td>" & vbCrLf & _

@@ -50,6 +50,11 @@ Partial Public Class BRARANIXMainForm
     ''' </summary>
     Dim folder_names As New List(Of Outlook.MAPIFolder)
     ''' <summary>
+    ''' The UI thread's context, taken as the form is created. The background scan records each
+    ''' folder through it, so folder_names and the menu are changed on the UI thread alone.
+    ''' </summary>
+    Dim ui_context As System.Threading.SynchronizationContext = System.Threading.SynchronizationContext.Current
+    ''' <summary>
     ''' Application-data folder used as scratch space for saved attachments and for the temporary
     ''' results XML file.
     ''' </summary>
@@ -120,23 +125,26 @@ Partial Public Class BRARANIXMainForm
         For int As Integer = 1 To folders.Count
             Try
                 If folders.Item(int).DefaultItemType = Outlook.OlItemType.olContactItem Then
-                    ' Folders named "Contacts" get no menu entry because the designer's Contacts
-                    ' entry already stands for the default folder. The Contains check keeps the
-                    ' same folder object from being listed twice.
-                    If folders.Item(int).Name <> "Contacts" And Not folder_names.Contains(folders.Item(int)) Then
-                        Dim addToolStripMenuItem As New ToolStripMenuItem()
+                    Dim folder As Outlook.MAPIFolder = folders.Item(int)
+                    ui_context.Send(Sub(state)
+                        ' Folders named "Contacts" get no menu entry because the designer's Contacts
+                        ' entry already stands for the default folder. The Contains check keeps the
+                        ' same folder object from being listed twice.
+                        If folder.Name <> "Contacts" And Not folder_names.Contains(folder) Then
+                            Dim addToolStripMenuItem As New ToolStripMenuItem()
 
-                        addToolStripMenuItem.Checked = False
-                        addToolStripMenuItem.CheckOnClick = False
-                        addToolStripMenuItem.CheckState = CheckState.Unchecked
-                        addToolStripMenuItem.Name = "ContactsToolStripMenuItem" & folders.Item(int).Name
-                        addToolStripMenuItem.Size = New System.Drawing.Size(152, 22)
-                        addToolStripMenuItem.Text = folders.Item(int).Name
-                        ChangeContactsGroupToolStripMenuItem.DropDownItems.Add(addToolStripMenuItem)
-                    End If
-                    ' Added even for folders named "Contacts", so folder_names can hold several
-                    ' folders with the same name. createVcard takes the first match.
-                    folder_names.Add(folders.Item(int))
+                            addToolStripMenuItem.Checked = False
+                            addToolStripMenuItem.CheckOnClick = False
+                            addToolStripMenuItem.CheckState = CheckState.Unchecked
+                            addToolStripMenuItem.Name = "ContactsToolStripMenuItem" & folder.Name
+                            addToolStripMenuItem.Size = New System.Drawing.Size(152, 22)
+                            addToolStripMenuItem.Text = folder.Name
+                            ChangeContactsGroupToolStripMenuItem.DropDownItems.Add(addToolStripMenuItem)
+                        End If
+                        ' Added even for folders named "Contacts", so folder_names can hold several
+                        ' folders with the same name. createVcard takes the first match.
+                        folder_names.Add(folder)
+                    End Sub, Nothing)
                 End If
 
             Catch ex As Exception
@@ -162,34 +170,34 @@ Partial Public Class BRARANIXMainForm
     Private Sub loadSkin(ByVal location As String)
         Dim skin_xml As String = "skin_xml.xml"
 
-        Dim fs As New System.IO.FileStream(location + skin_xml, FileMode.Open, FileAccess.Read)
+        Using fs As New System.IO.FileStream(location + skin_xml, FileMode.Open, FileAccess.Read)
 
-        Dim doc As New XmlDocument()
+            Dim doc As New XmlDocument()
 
-        ' Throws on XML that is not well formed before any control is touched, so a bad file
-        ' leaves the whole form unskinned.
-        doc.Load(fs)
+            ' Throws on XML that is not well formed before any control is touched, so a bad file
+            ' leaves the whole form unskinned.
+            doc.Load(fs)
 
-        Dim skin As New ReadSkin(doc)
-        skin.skinForm(Me)
-        skin.skinLogo(ad_browser)
-        skin.skinMenu(MenuStrip1)
-        skin.skinMenuItem(ALEXToolStripMenuItem)
-        skin.skinMenuItem(InviteAFriendToolStripMenuItem1)
-        skin.skinMenuItem(HelpToolStripMenuItem)
-        skin.skinTextArea(main_form_output_rtbox)
-        skin.skinLabel(main_form_attachments_label)
-        skin.skinListView(main_form_attachment_list_view)
-        skin.skinButton(main_form_convert_button)
-        skin.skinButton(main_form_remove_button)
-        skin.skinTextBox(key_form_text_box, True)
-        skin.skinTextBox(key_form_product_code_text_box, False)
-        skin.skinLink(key_form_link_label)
-        skin.skinLabel(key_form_product_code_label)
-        skin.skinButton(key_form_button)
-        skin.skinButton(key_form_back_button)
+            Dim skin As New ReadSkin(doc)
+            skin.skinForm(Me)
+            skin.skinLogo(ad_browser)
+            skin.skinMenu(MenuStrip1)
+            skin.skinMenuItem(ALEXToolStripMenuItem)
+            skin.skinMenuItem(InviteAFriendToolStripMenuItem1)
+            skin.skinMenuItem(HelpToolStripMenuItem)
+            skin.skinTextArea(main_form_output_rtbox)
+            skin.skinLabel(main_form_attachments_label)
+            skin.skinListView(main_form_attachment_list_view)
+            skin.skinButton(main_form_convert_button)
+            skin.skinButton(main_form_remove_button)
+            skin.skinTextBox(key_form_text_box, True)
+            skin.skinTextBox(key_form_product_code_text_box, False)
+            skin.skinLink(key_form_link_label)
+            skin.skinLabel(key_form_product_code_label)
+            skin.skinButton(key_form_button)
+            skin.skinButton(key_form_back_button)
 
-        fs.Close()
+        End Using
 
     End Sub
     ''' <summary>
@@ -416,18 +424,19 @@ Partial Public Class BRARANIXMainForm
         fileLocation = System.AppDomain.CurrentDomain.BaseDirectory()
         Dim skin_xml As String = "skin_xml.xml"
 
-        Dim fs As New System.IO.FileStream(fileLocation + skin_xml, FileMode.Open, FileAccess.Read)
+        Using fs As New System.IO.FileStream(fileLocation + skin_xml, FileMode.Open, FileAccess.Read)
 
-        Dim doc As New XmlDocument()
+            Dim doc As New XmlDocument()
 
-        doc.Load(fs)
+            doc.Load(fs)
 
-        Dim skin As New ReadSkin(doc)
-        Dim fuelPurchaseCode As String = skin.getSignup()
-        Try
-            System.Diagnostics.Process.Start("https://www.caltenix.example/desktop/refuel.html?pver=" + fuelPurchaseCode)
-        Catch ex As Exception
-        End Try
+            Dim skin As New ReadSkin(doc)
+            Dim fuelPurchaseCode As String = skin.getSignup()
+            Try
+                System.Diagnostics.Process.Start("https://www.caltenix.example/desktop/refuel.html?pver=" + fuelPurchaseCode)
+            Catch ex As Exception
+            End Try
+        End Using
     End Sub
     ''' <summary>
     ''' Opens the FAQ page in the default browser. A failure to launch is ignored.
@@ -446,19 +455,19 @@ Partial Public Class BRARANIXMainForm
         fileLocation = System.AppDomain.CurrentDomain.BaseDirectory()
         Dim skin_xml As String = "skin_xml.xml"
 
-        Dim fs As New System.IO.FileStream(fileLocation + skin_xml, FileMode.Open, FileAccess.Read)
+        Using fs As New System.IO.FileStream(fileLocation + skin_xml, FileMode.Open, FileAccess.Read)
 
-        Dim doc As New XmlDocument()
+            Dim doc As New XmlDocument()
 
-        doc.Load(fs)
+            doc.Load(fs)
 
-        Dim skin As New ReadSkin(doc)
-        Dim fuelPurchaseCode As String = skin.getSignup()
-        Try
-            System.Diagnostics.Process.Start("https://www.caltenix.example/desktop/signup.html?show=alex_desktop&ss=true&pver=" + fuelPurchaseCode)
-        Catch ex As Exception
-        End Try
-        fs.Close()
+            Dim skin As New ReadSkin(doc)
+            Dim fuelPurchaseCode As String = skin.getSignup()
+            Try
+                System.Diagnostics.Process.Start("https://www.caltenix.example/desktop/signup.html?show=alex_desktop&ss=true&pver=" + fuelPurchaseCode)
+            Catch ex As Exception
+            End Try
+        End Using
     End Sub
     ''' <summary>
     ''' Shows the registration controls. The stored code is still in the text box because the
@@ -584,16 +593,16 @@ Partial Public Class BRARANIXMainForm
         fileLocation = System.AppDomain.CurrentDomain.BaseDirectory()
         Dim skin_xml As String = "skin_xml.xml"
 
-        Dim fs As New System.IO.FileStream(fileLocation + skin_xml, FileMode.Open, FileAccess.Read)
+        Using fs As New System.IO.FileStream(fileLocation + skin_xml, FileMode.Open, FileAccess.Read)
 
-        Dim doc As New XmlDocument()
+            Dim doc As New XmlDocument()
 
-        doc.Load(fs)
+            doc.Load(fs)
 
-        Dim skin As New ReadSkin(doc)
-        Dim versionText As String() = skin.getVersion()
-        MessageBox.Show(versionText(0) + " - " + versionText(1) + vbCrLf + vbCrLf + versionText(2) + vbCrLf + versionText(3), "ALEX Desktop for Outlook")
-        fs.Close()
+            Dim skin As New ReadSkin(doc)
+            Dim versionText As String() = skin.getVersion()
+            MessageBox.Show(versionText(0) + " - " + versionText(1) + vbCrLf + vbCrLf + versionText(2) + vbCrLf + versionText(3), "ALEX Desktop for Outlook")
+        End Using
     End Sub
     ''' <summary>
     ''' Opens the support dialog modally with the Outlook application.
@@ -694,10 +703,9 @@ Partial Public Class BRARANIXMainForm
                             End If
                             Dim xmlFilePath As String = file_path + "/alex_results.xml"
 
-                            ' Every row uses the same fixed file name. CreateNew throws if that
-                            ' file already exists, and the surrounding empty Catch then skips the
-                            ' row without any output.
-                            Dim fs = New FileStream(xmlFilePath, FileMode.CreateNew, FileAccess.ReadWrite)
+                            ' Every row uses the same fixed file name; a file left from an earlier
+                            ' failure is overwritten.
+                            Dim fs = New FileStream(xmlFilePath, FileMode.Create, FileAccess.ReadWrite)
                             Dim sw As New StreamWriter(fs)
                             sw.Write(xml)
                             sw.Close()
@@ -733,7 +741,7 @@ Partial Public Class BRARANIXMainForm
                                 System.IO.File.Delete(xmlFilePath)
                             End If
                         Catch ex As Exception
-
+                            main_form_output_rtbox.Text &= "ERROR: Could not convert attachment " + attachment_name + vbCrLf
                         End Try
                     End If
                     ' current_email is set only for EMAIL rows and reset at the end of this block,
@@ -760,7 +768,7 @@ Partial Public Class BRARANIXMainForm
                                     End If
                                     Dim xmlFilePath As String = file_path + "/alex_results.xml"
 
-                                    Dim fs = New FileStream(xmlFilePath, FileMode.CreateNew, FileAccess.ReadWrite)
+                                    Dim fs = New FileStream(xmlFilePath, FileMode.Create, FileAccess.ReadWrite)
                                     Dim sw As New StreamWriter(fs)
                                     sw.Write(xml)
                                     sw.Close()
@@ -790,7 +798,7 @@ Partial Public Class BRARANIXMainForm
                                         System.IO.File.Delete(xmlFilePath)
                                     End If
                                 Catch ex As Exception
-
+                                    main_form_output_rtbox.Text &= "ERROR: Could not convert attachment " + attachment_name + vbCrLf
                                 End Try
                             End If
                         Next

@@ -9,10 +9,10 @@ Public Class BRARANIXSupportForm
     Private App As Outlook.Application
     Private _message As Outlook.MailItem
     ''' <summary>
-    ''' Filled only by loadSkin from the skin XML; the click handler writes each entry on its own
-    ''' line at the top of the mail body.
+    ''' Filled only by loadSkin from the skin XML, and empty when skinning fails; the click handler
+    ''' writes each entry on its own line at the top of the mail body.
     ''' </summary>
-    Private version As String()
+    Private version As String() = {}
 
     ''' <summary>
     ''' InitializeComponent must run before loadSkin because the skin styles the designer controls.
@@ -36,19 +36,19 @@ Public Class BRARANIXSupportForm
         Dim filename As String = "skin_xml.xml"
         ' The path is built by plain concatenation, so location must end with a directory
         ' separator. The file name is fixed.
-        Dim stream As New IO.FileStream(location & filename, IO.FileMode.Open, IO.FileAccess.Read)
-        Dim myXMLDoc As New XmlDocument()
+        Using stream As New IO.FileStream(location & filename, IO.FileMode.Open, IO.FileAccess.Read)
+            Dim myXMLDoc As New XmlDocument()
 
 
-        myXMLDoc.Load(stream)
-        Dim skin As New ReadSkin(myXMLDoc)
-        skin.skinLogo(add_browser)
-        skin.skinForm(Me)
-        skin.skinTextBox(textBox1, True)
-        skin.skinTextArea(support_msg)
-        version = skin.getVersion()
-        skin.skinButton(button1)
-        stream.Close()
+            myXMLDoc.Load(stream)
+            Dim skin As New ReadSkin(myXMLDoc)
+            skin.skinLogo(add_browser)
+            skin.skinForm(Me)
+            skin.skinTextBox(textBox1, True)
+            skin.skinTextArea(support_msg)
+            version = skin.getVersion()
+            skin.skinButton(button1)
+        End Using
 
     End Sub
 
@@ -72,7 +72,8 @@ Public Class BRARANIXSupportForm
                 _message.To = "support@caltenix.example"
                 _message.Send()
             Catch ex2 As Exception
-
+                MessageBox.Show(ex2.ToString(), "ALEX Desktop")
+                Exit Sub
             End Try
             MessageBox.Show("Your support email has been sent.", "ALEX Desktop")
             Me.Close()

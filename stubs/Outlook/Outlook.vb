@@ -52,17 +52,18 @@ Namespace Microsoft.Office.Interop.Outlook
     End Class
 
     Public Class Recipient
-        Public Sub New(ByVal name As String)
+        Public Sub New(ByVal name As String, ByVal address As String)
             Me.Name = name
+            Me.Address = address
         End Sub
 
         Public ReadOnly Property Name As String
+        Public ReadOnly Property Address As String
     End Class
 
     Public Interface _NameSpace
         ReadOnly Property Folders As Folders
         ReadOnly Property CurrentUser As Recipient
-        ReadOnly Property CurrentProfileName As String
         Function GetDefaultFolder(ByVal FolderType As OlDefaultFolders) As MAPIFolder
         Function GetItemFromID(ByVal EntryIDItem As String) As Object
     End Interface
@@ -88,9 +89,8 @@ Namespace Microsoft.Office.Interop.Outlook
 
         Public ReadOnly Property Folders As New Folders() Implements _NameSpace.Folders
 
-        Public ReadOnly Property CurrentUser As New Recipient(Environment.UserName) Implements _NameSpace.CurrentUser
-
-        Public ReadOnly Property CurrentProfileName As String = "Outlook" Implements _NameSpace.CurrentProfileName
+        ''' <summary>The store's owner: the user of this machine, with a local mail address.</summary>
+        Public ReadOnly Property CurrentUser As New Recipient(Environment.UserName, Environment.UserName & "@" & Environment.MachineName) Implements _NameSpace.CurrentUser
 
         Public Function GetDefaultFolder(ByVal FolderType As OlDefaultFolders) As MAPIFolder Implements _NameSpace.GetDefaultFolder
             Return _defaults(FolderType)
