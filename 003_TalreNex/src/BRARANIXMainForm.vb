@@ -114,7 +114,7 @@ Partial Public Class BRARANIXMainForm
     ''' from there.
     ''' </summary>
     Private Sub BackgroundProcess()
-        GetAllContactFolders(CType(App.Session, Outlook._NameSpace).Folders)
+        GetAllContactFolders(App.Session.Folders)
     End Sub
     ''' <summary>
     ''' Outlook collections are 1-based, hence the loop from 1 to Count. Each contact-type folder is
@@ -351,7 +351,7 @@ Partial Public Class BRARANIXMainForm
         If resultset.ErrCode > 0 Then
             Me.main_form_output_rtbox.Text &= "No vCard was created due to the following error:" + vbCrLf + resultset.ErrText + vbCrLf
         Else
-            Dim f As Outlook.MAPIFolder = CType(CType(Me.App.Session, Outlook._NameSpace).GetDefaultFolder(Outlook.OlDefaultFolders.olFolderContacts), Outlook.MAPIFolder)
+            Dim f As Outlook.MAPIFolder = Me.App.Session.GetDefaultFolder(Outlook.OlDefaultFolders.olFolderContacts)
             ' When no scanned folder has the chosen name, e.g. because the scan has not finished,
             ' f stays the default contacts folder.
             If default_contacts_folder <> "Contacts" Then
@@ -363,20 +363,20 @@ Partial Public Class BRARANIXMainForm
                 Next
             End If
             ' Items.Add creates the contact inside folder f.
-            Dim new_card As Outlook.ContactItem = CType(CType(f.Items, Outlook._Items).Add(Outlook.OlItemType.olContactItem), Outlook.ContactItem)
-            CType(new_card, Outlook._ContactItem).FirstName = resultset.PersonalData.GivenName
-            CType(new_card, Outlook._ContactItem).LastName = resultset.PersonalData.FamilyName
-            CType(new_card, Outlook._ContactItem).Email1Address = resultset.PersonalData.Email
-            CType(new_card, Outlook._ContactItem).CompanyName = resultset.PersonalData.EmploymentHistories.EmployerName
+            Dim new_card As Outlook.ContactItem = CType(f.Items.Add(Outlook.OlItemType.olContactItem), Outlook.ContactItem)
+            new_card.FirstName = resultset.PersonalData.GivenName
+            new_card.LastName = resultset.PersonalData.FamilyName
+            new_card.Email1Address = resultset.PersonalData.Email
+            new_card.CompanyName = resultset.PersonalData.EmploymentHistories.EmployerName
             ' Only the first address line is used. With no lines at all, the street stays unset.
             Dim address_lines_length As Integer = resultset.PersonalData.PostalAddress.AddressLines.Count
             If address_lines_length > 0 Then
-                CType(new_card, Outlook._ContactItem).HomeAddressStreet = resultset.PersonalData.PostalAddress.AddressLines(0).AddressLine
+                new_card.HomeAddressStreet = resultset.PersonalData.PostalAddress.AddressLines(0).AddressLine
             End If
-            CType(new_card, Outlook._ContactItem).HomeAddressCity = resultset.PersonalData.PostalAddress.Municipality
-            CType(new_card, Outlook._ContactItem).HomeAddressState = resultset.PersonalData.PostalAddress.Region
-            CType(new_card, Outlook._ContactItem).HomeAddressPostalCode = resultset.PersonalData.PostalAddress.PostalCode
-            CType(new_card, Outlook._ContactItem).HomeAddressCountry = resultset.PersonalData.PostalAddress.CountryCode
+            new_card.HomeAddressCity = resultset.PersonalData.PostalAddress.Municipality
+            new_card.HomeAddressState = resultset.PersonalData.PostalAddress.Region
+            new_card.HomeAddressPostalCode = resultset.PersonalData.PostalAddress.PostalCode
+            new_card.HomeAddressCountry = resultset.PersonalData.PostalAddress.CountryCode
             Try
                 ' Only the labels "Home" and "Cell" are copied, formatted as "(area) number"; area
                 ' 555 and number 0100 give "(555) 0100". A later number with the same label
@@ -385,21 +385,21 @@ Partial Public Class BRARANIXMainForm
                 For i As Integer = 0 To resultset.PersonalData.VoiceNumbers.Count - 1
                     Dim label As String = resultset.PersonalData.VoiceNumbers(i).Label
                     If label = "Home" Then
-                        CType(new_card, Outlook._ContactItem).HomeTelephoneNumber = "(" + resultset.PersonalData.VoiceNumbers(i).AreaCode + ") " + resultset.PersonalData.VoiceNumbers(i).TelNumber
+                        new_card.HomeTelephoneNumber = "(" + resultset.PersonalData.VoiceNumbers(i).AreaCode + ") " + resultset.PersonalData.VoiceNumbers(i).TelNumber
                     ElseIf label = "Cell" Then
-                        CType(new_card, Outlook._ContactItem).MobileTelephoneNumber = "(" + resultset.PersonalData.VoiceNumbers(i).AreaCode + ") " + resultset.PersonalData.VoiceNumbers(i).TelNumber
+                        new_card.MobileTelephoneNumber = "(" + resultset.PersonalData.VoiceNumbers(i).AreaCode + ") " + resultset.PersonalData.VoiceNumbers(i).TelNumber
                     End If
                 Next
             Catch ex As Exception
 
             End Try
-            CType(new_card, Outlook._ContactItem).Body = plain_text
+            new_card.Body = plain_text
             ' Save and move failures are swallowed, and the success message below is still
             ' appended.
             Try
-                CType(new_card, Outlook._ContactItem).Save()
+                new_card.Save()
                 If default_contacts_folder <> "Contacts" Then
-                    new_card = CType(CType(new_card, Outlook._ContactItem).Move(f), Outlook.ContactItem)
+                    new_card = CType(new_card.Move(f), Outlook.ContactItem)
                 End If
             Catch ex As Exception
 
@@ -632,11 +632,11 @@ Partial Public Class BRARANIXMainForm
         Try
             Dim selected_email As Outlook.MailItem = Nothing
             Dim email_information(3) As String
-            For int As Integer = 1 To CType(CType(App, Outlook._Application).ActiveExplorer, Outlook._Explorer).Selection.Count
-                selected_email = CType(CType(CType(App, Outlook._Application).ActiveExplorer, Outlook._Explorer).Selection.Item(int), Outlook.MailItem)
-                For atch_int As Integer = 1 To CType(selected_email, Outlook._MailItem).Attachments.Count
-                    email_information(0) = CType(selected_email, Outlook._MailItem).Attachments.Item(atch_int).FileName
-                    email_information(1) = CType(selected_email, Outlook._MailItem).EntryID
+            For int As Integer = 1 To App.ActiveExplorer.Selection.Count
+                selected_email = CType(App.ActiveExplorer.Selection.Item(int), Outlook.MailItem)
+                For atch_int As Integer = 1 To selected_email.Attachments.Count
+                    email_information(0) = selected_email.Attachments.Item(atch_int).FileName
+                    email_information(1) = selected_email.EntryID
                     email_information(2) = "EMAIL"
 
 
@@ -684,7 +684,7 @@ Partial Public Class BRARANIXMainForm
                     ' For EMAIL rows, column 1 holds the EntryID. The mail is only fetched here;
                     ' the block after this If does the conversion.
                     If selected.Item(int).SubItems(2).Text = "EMAIL" Then
-                        current_email = CType(CType(Me.App.Session, Outlook._NameSpace).GetItemFromID(CStr(selected.Item(int).SubItems(1).Text)), Outlook.MailItem)
+                        current_email = CType(Me.App.Session.GetItemFromID(selected.Item(int).SubItems(1).Text), Outlook.MailItem)
                     Else
                         error_flag = False
                         attachment_name = selected.Item(int).SubItems(0).Text
@@ -747,21 +747,21 @@ Partial Public Class BRARANIXMainForm
                     ' current_email is set only for EMAIL rows and reset at the end of this block,
                     ' so file rows never reach it.
                     If Not (current_email Is Nothing) Then
-                        For i As Integer = 1 To CType(current_email, Outlook._MailItem).Attachments.Count
+                        For i As Integer = 1 To current_email.Attachments.Count
                             ' Attachments are matched by file name. An email holding two
                             ' attachments with the same name has both converted for one row.
-                            If CType(current_email, Outlook._MailItem).Attachments.Item(i).FileName = selected.Item(int).SubItems(0).Text Then
+                            If current_email.Attachments.Item(i).FileName = selected.Item(int).SubItems(0).Text Then
                                 error_flag = False
-                                attachment_name = CType(current_email, Outlook._MailItem).Attachments.Item(i).FileName
+                                attachment_name = current_email.Attachments.Item(i).FileName
                                 ' Path.GetFileName strips any directory parts from the attachment
                                 ' name, so the save stays in the scratch folder. The saved copy is
                                 ' deleted right after encoding, before the upload.
-                                saved_path = file_path + "/" + Path.GetFileName(CType(current_email, Outlook._MailItem).Attachments.Item(i).FileName)
-                                CType(current_email, Outlook._MailItem).Attachments.Item(i).SaveAsFile(saved_path)
+                                saved_path = file_path + "/" + Path.GetFileName(current_email.Attachments.Item(i).FileName)
+                                current_email.Attachments.Item(i).SaveAsFile(saved_path)
                                 Dim converted_64bit As String = Me.ConvertFileToBase64(saved_path)
                                 System.IO.File.Delete(saved_path)
                                 Try
-                                    Dim xml As String = Me.calteNix.ParseDocNew(Me.product_code, CType(current_email, Outlook._MailItem).Attachments.Item(i).FileName, converted_64bit, "", "", "", "")
+                                    Dim xml As String = Me.calteNix.ParseDocNew(Me.product_code, current_email.Attachments.Item(i).FileName, converted_64bit, "", "", "", "")
 
                                     If xml.StartsWith("STATUS") Then
                                         xml = "<?xml version=" + Chr(34) + "1.0" + Chr(34) + " encoding=" + Chr(34) + "UTF-8" + Chr(34) + "?><CalteNixXMLResults><processingErrors><Error><ErrorCode>701</ErrorCode><ErrorMessage>" + xml + "</ErrorMessage></Error></processingErrors></CalteNixXMLResults>"
@@ -826,14 +826,14 @@ Partial Public Class BRARANIXMainForm
     ''' the next conversion; picking "Contacts" returns to the default folder.
     ''' </summary>
     Private Sub toolStripDropDownItem_DropDownItemClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles ChangeContactsGroupToolStripMenuItem.DropDownItemClicked
-        For Each int As ToolStripDropDownItem In CType(Me.ChangeContactsGroupToolStripMenuItem, ToolStripMenuItem).DropDownItems
-            If int.Text = e.ClickedItem.Text Then
-                CType(int, ToolStripMenuItem).Checked = True
-                CType(int, ToolStripMenuItem).CheckState = CheckState.Checked
-                default_contacts_folder = CType(int, ToolStripMenuItem).Text
+        For Each menu_item As ToolStripMenuItem In Me.ChangeContactsGroupToolStripMenuItem.DropDownItems
+            If menu_item.Text = e.ClickedItem.Text Then
+                menu_item.Checked = True
+                menu_item.CheckState = CheckState.Checked
+                default_contacts_folder = menu_item.Text
             Else
-                CType(int, ToolStripMenuItem).Checked = False
-                CType(int, ToolStripMenuItem).CheckState = CheckState.Unchecked
+                menu_item.Checked = False
+                menu_item.CheckState = CheckState.Unchecked
             End If
         Next
     End Sub
