@@ -94,8 +94,8 @@ Partial Public Class BRARANIXEmailForm
             ' The sender's display name fills the header link text and the footer; its first word,
             ' taken by the split below, signs the letter, so 'Jane Doe' signs as 'Jane', and a
             ' name with no space is used whole.
-            Dim user As String = App.Session.CurrentUser.Name.ToString()
-            Dim fname_lname() As String = user.Split(CType(" ", Char))
+            Dim user As String = App.Session.CurrentUser.Name
+            Dim fname_lname() As String = user.Split(" "c)
             ' The sender's address is what the header mailto link points at.
             Dim email As String = App.Session.CurrentUser.Address
             Dim recipients() As String = to_box.Text.Split(New Char() {";"c}, StringSplitOptions.RemoveEmptyEntries)

@@ -44,7 +44,7 @@ Public Class ReadSkin
         Dim child As XmlNode
         For Each child In xml_node(0).ChildNodes
             If child.Name = "AppName" Then
-                Version(0) = child.InnerText.ToString
+                Version(0) = child.InnerText
             End If
             If child.Name = "ReleaseVersion" Then
                 Version(1) = child.InnerText
@@ -70,7 +70,7 @@ Public Class ReadSkin
         Dim child As XmlNode
         For Each child In xml_node(0).ChildNodes
             If child.Name = "SignupTag" Then
-                getSignup = child.InnerText.ToString
+                getSignup = child.InnerText
             End If
         Next
         Return getSignup
@@ -151,7 +151,6 @@ Public Class ReadSkin
         Dim colorString() As String
         Dim colorString2() As String
         Dim colorString3() As String
-        Dim colorString4() As String
 
         For Each child In xml_node(0).ChildNodes
             If child.Name = "FormColorBG" And lbl = True Then
@@ -172,8 +171,6 @@ Public Class ReadSkin
             ' With lbl False, the fore colour becomes black only if a TextColor child exists;
             ' without one the box keeps its current fore colour.
             If child.Name = "TextColor" And lbl = False Then
-                Dim txt = child.InnerText
-                colorString4 = txt.Split(",")
                 txb.ForeColor = Color.FromArgb(0, 0, 0)
             End If
         Next
